@@ -453,6 +453,7 @@ Partial Class frmAlert
         '
         'extraTimer
         '
+        Me.extraTimer.Enabled = True
         Me.extraTimer.Interval = 38000
         '
         'chkRememberMeHere

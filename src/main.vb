@@ -165,7 +165,7 @@ Module Main
             ' Voice is used only when speech is available. If Speak fails, the chosen wav plays
             ' instead. Any AlertWav other than Space plays bells.
             If gAlertType = AlertType.Voice And bSpeechAvailable Then
-                If Not Main.Speak(gLinkText) Then
+                If Not Speak(gLinkText) Then
                     If gAlertWav = AlertWav.Space Then
                         oSound.PlayWaveResource("SPACE.wav")
                     Else
@@ -295,7 +295,7 @@ Module Main
     End Function
 
     Sub Main()
-        Dim frmMain As New frmAlert
+        Dim frmMain As frmAlert = My.Forms.frmAlert
         ' Application.Run blocks until frmMain closes.
         Application.Run(frmMain)
         frmMain.Hide()
