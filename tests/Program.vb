@@ -1,4 +1,5 @@
 Imports System.Threading
+Imports NorbeLia
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -10,20 +11,37 @@ Public NotInheritable Class Program
     Implements IDisposable
 
     Public Shared ReadOnly SettingsPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "WelbeRioSoftware", "NorbeLia.Settings")
-    Public Alert As NorbeLia.frmAlert
+    Public Alert As frmAlert
     Private ReadOnly oThread As Thread
 
-    Public Sub New()
+    ''' <summary>Starts the program with the given fields in its settings file, or none.</summary>
+    Public Sub New(Optional ByVal sSettings As String = Nothing)
+        If IO.Directory.Exists(IO.Path.GetDirectoryName(SettingsPath)) Then IO.Directory.Delete(IO.Path.GetDirectoryName(SettingsPath), True)
+        If sSettings IsNot Nothing Then IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(SettingsPath))
+        If sSettings IsNot Nothing Then IO.File.WriteAllText(SettingsPath, "<Settings><Main>" & sSettings & "</Main></Settings>")
+        ' A new process starts with these.
+        Main.gUserName = Nothing
+        Main.gPassword = Nothing
+        Main.gOperatorID = 0
+        Main.bLoggedIN = False
+        Main.bOnline = False
+        Main.gProxyIP1 = Nothing
+        WebService.gOPanelURL = ""
         Dim oReady As New ManualResetEvent(False)
         oThread = New Thread(Sub()
                                  Alert = NorbeLia.My.MyProject.Forms.frmAlert
                                  AddHandler Application.Idle, Sub() oReady.Set()
-                                 NorbeLia.Main.Main()
+                                 Main.Main()
                              End Sub)
         oThread.SetApartmentState(ApartmentState.STA)
         oThread.IsBackground = True
         oThread.Start()
         Assert.True(oReady.WaitOne(30000), "Sub Main did not start")
+        ' The tests tick the timers themselves.
+        OnUi(Sub()
+                 Alert.mainTimer.Interval = 100000000
+                 Alert.extraTimer.Interval = 100000000
+             End Sub)
     End Sub
 
     Public Sub OnUi(ByVal oAction As Action)
@@ -34,8 +52,47 @@ Public NotInheritable Class Program
         Return CType(Alert.Invoke(oFunction), T)
     End Function
 
+    ''' <summary>Raises a timer's Tick, as the timer does when its interval has passed.</summary>
+    Public Sub Tick(ByVal oTimer As System.Windows.Forms.Timer)
+        OnUi(Sub() GetType(System.Windows.Forms.Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oTimer, New Object() {EventArgs.Empty}))
+    End Sub
+
+    Public Sub LogIn(ByVal sUser As String, ByVal sPassword As String)
+        OnUi(Sub()
+                 Alert.txtUsername.Text = sUser
+                 Alert.txtPassword.Text = sPassword
+                 Alert.btnOk.PerformClick()
+             End Sub)
+    End Sub
+
+    ''' <summary>The back colours of the alert popups that are open, oldest first.</summary>
+    Public Function Popups() As List(Of Color)
+        Return OnUi(Function() Application.OpenForms.OfType(Of NotifyWindow).Select(Function(f) f.BackColor).ToList())
+    End Function
+
+    Public Function OpenForm(Of T As Form)() As T
+        Return OnUi(Function() Application.OpenForms.OfType(Of T).LastOrDefault())
+    End Function
+
+    Public Function IsOnlineIcon() As Boolean
+        Return OnUi(Function() Alert.nfiAlert.Text.EndsWith("- Online"))
+    End Function
+
+    Public Shared Sub WaitFor(ByVal oCondition As Func(Of Boolean), ByVal sMessage As String)
+        Dim dUntil As Date = Now.AddSeconds(20)
+        Do Until oCondition()
+            Assert.True(Now < dUntil, sMessage)
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
-        OnUi(Sub() Alert.Close())
+        OnUi(Sub()
+                 For Each oForm As Form In Application.OpenForms.Cast(Of Form).ToList()
+                     If oForm IsNot Alert Then oForm.Dispose()
+                 Next
+                 Alert.Close()
+             End Sub)
         oThread.Join(10000)
     End Sub
 End Class

@@ -2,7 +2,6 @@ Public Class StartTests
 
     <Fact>
     Public Sub WithoutSettingsTheSettingsWindowShowsWithTheCreateAccountLink()
-        IO.File.Delete(Program.SettingsPath)
         Using oProgram As New Program
             With oProgram
                 Assert.True(.OnUi(Function() .Alert.Visible))
