@@ -2,7 +2,7 @@ Public Class AlertTests
 
     <Fact>
     Public Sub EachEventPopsUpInItsColourOnePerPoll()
-        Using oService As New Service, oProgram As New Program("<NewVisitorAlert>-1</NewVisitorAlert><NewTicketAlert>-1</NewTicketAlert>")
+        Using oService As New Service, oProgram As New Program(Program.Quiet & "<NewVisitorAlert>-1</NewVisitorAlert><NewTicketAlert>-1</NewTicketAlert>")
             With oProgram
                 oService.AddOperator("ann", "pw", "paid")
                 .LogIn("ann", "pw")

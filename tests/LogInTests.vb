@@ -2,7 +2,7 @@ Public Class LogInTests
 
     <Fact>
     Public Sub LogInAnswersEachAccountStatus()
-        Using oService As New Service, oProgram As New Program
+        Using oService As New Service, oProgram As New Program(Program.Quiet)
             With oProgram
                 Dim iId As Integer = oService.AddOperator("paid", "pw", "paid")
                 .LogIn("paid", "wrong")

@@ -11,6 +11,8 @@ Public NotInheritable Class Program
     Implements IDisposable
 
     Public Shared ReadOnly SettingsPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "WelbeRioSoftware", "NorbeLia.Settings")
+    ''' <summary>Settings that mute the alerts: Mono's sound player stalls without a sound card.</summary>
+    Public Const Quiet As String = "<AlertType>2</AlertType>"
     Public Alert As frmAlert
     Private ReadOnly oThread As Thread
 
