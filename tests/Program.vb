@@ -22,18 +22,18 @@ Public NotInheritable Class Program
         If sSettings IsNot Nothing Then IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(SettingsPath))
         If sSettings IsNot Nothing Then IO.File.WriteAllText(SettingsPath, "<Settings><Main>" & sSettings & "</Main></Settings>")
         ' A new process starts with these.
-        Main.gUserName = Nothing
-        Main.gPassword = Nothing
-        Main.gOperatorID = 0
-        Main.bLoggedIN = False
-        Main.bOnline = False
-        Main.gProxyIP1 = Nothing
+        NorbeLia.Main.gUserName = Nothing
+        NorbeLia.Main.gPassword = Nothing
+        NorbeLia.Main.gOperatorID = 0
+        NorbeLia.Main.bLoggedIN = False
+        NorbeLia.Main.bOnline = False
+        NorbeLia.Main.gProxyIP1 = Nothing
         WebService.gOPanelURL = ""
         Dim oReady As New ManualResetEvent(False)
         oThread = New Thread(Sub()
                                  Alert = NorbeLia.My.MyProject.Forms.frmAlert
                                  AddHandler Application.Idle, Sub() oReady.Set()
-                                 Main.Main()
+                                 NorbeLia.Main.Main()
                              End Sub)
         oThread.SetApartmentState(ApartmentState.STA)
         oThread.IsBackground = True
@@ -58,6 +58,20 @@ Public NotInheritable Class Program
     Public Sub Tick(ByVal oTimer As System.Windows.Forms.Timer)
         OnUi(Sub() GetType(System.Windows.Forms.Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oTimer, New Object() {EventArgs.Empty}))
     End Sub
+
+    ''' <summary>Calls a control's protected On-method, as the control does on a user's action.</summary>
+    Public Sub Raise(ByVal oControl As Object, ByVal sMethod As String, ByVal oArgs As EventArgs)
+        OnUi(Sub() oControl.GetType().GetMethod(sMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oControl, New Object() {oArgs}))
+    End Sub
+
+    ''' <summary>A private field of a module or class of the program.</summary>
+    Public Shared Function Field(ByVal oType As Type, ByVal sName As String, Optional ByVal oObject As Object = Nothing) As Object
+        Return oType.GetField(sName, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static Or Reflection.BindingFlags.Instance).GetValue(oObject)
+    End Function
+
+    Public Function Browser() As frmWebBrowser
+        Return OnUi(Function() NorbeLia.My.MyProject.Forms.frmWebBrowser)
+    End Function
 
     Public Sub LogIn(ByVal sUser As String, ByVal sPassword As String)
         OnUi(Sub()

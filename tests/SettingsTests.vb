@@ -1,0 +1,46 @@
+Public Class SettingsTests
+
+    <Fact>
+    Public Sub OkWarnsOnAnEmptyFieldAndOtherwiseSavesTheSettingsAndLogsIn()
+        Using oService As New Service, oProgram As New Program
+            With oProgram
+                oService.AddOperator("ann", "pw", "paid")
+                .OnUi(Sub() .Alert.txtUsername.Text = "ann")
+                .Alert.BeginInvoke(New Action(Sub() .Alert.btnOk.PerformClick()))
+                Program.WaitFor(Function() .OpenForm(Of Form)() IsNot Nothing AndAlso .OnUi(Function() .OpenForm(Of Form)().Text) = "NorbeLia - Warning", "no warning")
+                .OnUi(Sub() .OpenForm(Of Form)().Close())
+                Assert.False(IO.File.Exists(Program.SettingsPath))
+                Assert.False(.IsOnlineIcon())
+
+                .LogIn("ann", "pw")
+                Assert.Contains("<Username>ann</Username>", IO.File.ReadAllText(Program.SettingsPath))
+                Assert.True(.IsOnlineIcon())
+            End With
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MissingFieldsTakeDefaultsAndOkPurgesCredentialsAndProxyWhenNotRemembered()
+        Using oService As New Service, oProgram As New Program(Program.Quiet & "<Username>ann</Username><Password>pw</Password><ProxyIP1>127</ProxyIP1><ProxyIP2>0</ProxyIP2><ProxyIP3>0</ProxyIP3><ProxyIP4>1</ProxyIP4><ProxyPort>" & oService.Port & "</ProxyPort><AutoOnline>0</AutoOnline><ShowStats>-1</ShowStats>")
+            With oProgram
+                Assert.Equal("ann", .OnUi(Function() .Alert.txtUsername.Text))
+                Assert.Equal("30", .OnUi(Function() .Alert.cmbLogOFFTime.Text))
+                Assert.Equal(30, NorbeLia.Main.iLogOFFTime)
+                Assert.True(.OnUi(Function() .Alert.chkTicketEvents.Checked))
+                Assert.False(.OnUi(Function() .Alert.chkNewVisitorAlert.Checked))
+                Assert.Equal("127", NorbeLia.Main.gProxyIP1)
+
+                .OnUi(Sub() .Alert.chkRemember.Checked = False)
+                oService.AddOperator("ann", "pw", "paid")
+                .LogIn("ann", "pw")
+                Assert.True(.IsOnlineIcon())
+                Dim sSaved As String = IO.File.ReadAllText(Program.SettingsPath)
+                Assert.DoesNotContain("Username", sSaved)
+                Assert.DoesNotContain("Password", sSaved)
+                Assert.DoesNotContain("Proxy", sSaved)
+                Assert.Contains("<ShowStats>-1</ShowStats>", sSaved)
+                Assert.Equal("", .OnUi(Function() .Alert.txtUsername.Text))
+            End With
+        End Using
+    End Sub
+End Class
