@@ -13,8 +13,28 @@ Public NotInheritable Class Program
     Public Shared ReadOnly SettingsPath As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "WelbeRioSoftware", "NorbeLia.Settings")
     ''' <summary>Settings that mute the alerts: Mono's sound player stalls without a sound card.</summary>
     Public Const Quiet As String = "<AlertType>2</AlertType>"
-    Public Alert As frmAlert
-    Private ReadOnly oThread As Thread
+    Public Shared Alert As frmAlert
+    ' One UI thread runs Sub Main for every test in turn: Mono's WindowsFormsSynchronizationContext
+    ' posts the async polls' completions to the first thread that ran a message loop.
+    Private Shared ReadOnly oStart As New AutoResetEvent(False)
+    Private Shared ReadOnly oReady As New ManualResetEvent(False)
+    Private Shared ReadOnly oStopped As New AutoResetEvent(False)
+    Private Shared ReadOnly oThread As Thread = StartThread()
+
+    Private Shared Function StartThread() As Thread
+        StartThread = New Thread(Sub()
+                                     AddHandler Application.Idle, Sub() oReady.Set()
+                                     Do
+                                         oStart.WaitOne()
+                                         Alert = NorbeLia.My.MyProject.Forms.frmAlert
+                                         NorbeLia.Main.Main()
+                                         oStopped.Set()
+                                     Loop
+                                 End Sub)
+        StartThread.SetApartmentState(ApartmentState.STA)
+        StartThread.IsBackground = True
+        StartThread.Start()
+    End Function
 
     ''' <summary>Starts the program with the given fields in its settings file, or none.</summary>
     Public Sub New(Optional ByVal sSettings As String = Nothing)
@@ -28,16 +48,10 @@ Public NotInheritable Class Program
         NorbeLia.Main.bLoggedIN = False
         NorbeLia.Main.bOnline = False
         NorbeLia.Main.gProxyIP1 = Nothing
+        NorbeLia.Main.oVoice = Nothing
         WebService.gOPanelURL = ""
-        Dim oReady As New ManualResetEvent(False)
-        oThread = New Thread(Sub()
-                                 Alert = NorbeLia.My.MyProject.Forms.frmAlert
-                                 AddHandler Application.Idle, Sub() oReady.Set()
-                                 NorbeLia.Main.Main()
-                             End Sub)
-        oThread.SetApartmentState(ApartmentState.STA)
-        oThread.IsBackground = True
-        oThread.Start()
+        oReady.Reset()
+        oStart.Set()
         Assert.True(oReady.WaitOne(30000), "Sub Main did not start")
         ' The tests tick the timers themselves.
         OnUi(Sub()
@@ -109,6 +123,6 @@ Public NotInheritable Class Program
                  Next
                  Alert.Close()
              End Sub)
-        oThread.Join(10000)
+        Assert.True(oStopped.WaitOne(10000), "Sub Main did not end")
     End Sub
 End Class
