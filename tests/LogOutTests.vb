@@ -43,6 +43,7 @@ Public Class LogOutTests
     Public Sub TheIconFollowsTheServicesOnlineState()
         Using oService As New Service, oProgram As New Program(Program.Quiet)
             With oProgram
+                Assert.True(.OnUi(Function() .Alert.extraTimer.Enabled))
                 Dim iId As Integer = oService.AddOperator("ann", "pw", "paid")
                 .LogIn("ann", "pw")
                 oService.Admin("offline?user=ann")
@@ -64,7 +65,7 @@ Public Class LogOutTests
     Public Sub ExitLogsOutAndEndsTheProgram()
         Using oService As New Service
             Dim iId As Integer = oService.AddOperator("ann", "pw", "paid")
-            Dim oInfo As New ProcessStartInfo("mono", """" & GetType(ChildProgram).Assembly.Location & """ " & oService.Port & " ann pw")
+            Dim oInfo As New ProcessStartInfo("mono", """" & GetType(Child.ChildProgram).Assembly.Location & """ " & oService.Port & " ann pw")
             oInfo.UseShellExecute = False
             oInfo.RedirectStandardOutput = True
             Using oChild As Process = Process.Start(oInfo)
@@ -77,19 +78,21 @@ Public Class LogOutTests
     End Sub
 End Class
 
-''' <summary>
-''' Started by ExitLogsOutAndEndsTheProgram as a process of its own, since Exit ends the process:
-''' logs in, says whether the icon is online, then picks Exit.
-''' </summary>
-Module ChildProgram
-    Sub Main(ByVal args() As String)
-        Service.PointAt(CInt(args(0)))
-        Dim oProgram As New Program(Program.Quiet)
-        oProgram.LogIn(args(1), args(2))
-        Console.WriteLine(If(oProgram.IsOnlineIcon(), "online", "offline"))
-        Console.Out.Flush()
-        oProgram.OnUi(Sub() oProgram.Alert.mnuExit.PerformClick())
-        Threading.Thread.Sleep(10000)
-        Console.WriteLine("still running")
-    End Sub
-End Module
+Namespace Child
+    ''' <summary>
+    ''' Started by ExitLogsOutAndEndsTheProgram as a process of its own, since Exit ends the process:
+    ''' logs in, says whether the icon is online, then picks Exit.
+    ''' </summary>
+    Module ChildProgram
+        Sub Main(ByVal args() As String)
+            NorbeLia.Tests.Service.PointAt(CInt(args(0)))
+            Dim oProgram As New NorbeLia.Tests.Program(NorbeLia.Tests.Program.Quiet)
+            oProgram.LogIn(args(1), args(2))
+            Console.WriteLine(If(oProgram.IsOnlineIcon(), "online", "offline"))
+            Console.Out.Flush()
+            oProgram.OnUi(Sub() oProgram.Alert.mnuExit.PerformClick())
+            Threading.Thread.Sleep(10000)
+            Console.WriteLine("still running")
+        End Sub
+    End Module
+End Namespace

@@ -7,8 +7,10 @@ Public Class SettingsTests
                 oService.AddOperator("ann", "pw", "paid")
                 .OnUi(Sub() .Alert.txtUsername.Text = "ann")
                 .Alert.BeginInvoke(New Action(Sub() .Alert.btnOk.PerformClick()))
-                Program.WaitFor(Function() .OpenForm(Of Form)() IsNot Nothing AndAlso .OnUi(Function() .OpenForm(Of Form)().Text) = "NorbeLia - Warning", "no warning")
-                .OnUi(Sub() .OpenForm(Of Form)().Close())
+                Dim Warning = Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Text = "NorbeLia - Warning" AndAlso f.Visible)
+                Program.WaitFor(Function() .OnUi(Warning) IsNot Nothing, "no warning")
+                .OnUi(Sub() Warning().Close())
+                Program.WaitFor(Function() .OnUi(Warning) Is Nothing, "the warning stayed")
                 Assert.False(IO.File.Exists(Program.SettingsPath))
                 Assert.False(.IsOnlineIcon())
 
