@@ -1,6 +1,8 @@
 ' Stand-in for the Windows speech (SAPI) interop library SpeechLib, which can't be had here.
 ' It hands the work to Debian's espeak-ng: the voices are those "espeak-ng --voices" lists, and
-' Speak runs espeak-ng with the chosen voice. Without espeak-ng it lists no voices.
+' Speak runs espeak-ng with the chosen voice. Texts are spoken one at a time, in call order: an
+' asynchronous Speak returns at once, any other returns once its text is spoken. Without espeak-ng
+' it lists no voices.
 Namespace SpeechLib
 
     Public Enum SpeechVoiceSpeakFlags
@@ -30,6 +32,10 @@ Namespace SpeechLib
     Public Class SpVoiceClass
         Public Property Voice As ISpeechObjectToken
 
+        ' The last text queued: each Speak's espeak-ng run is chained after it.
+        Private oQueue As Task = Task.CompletedTask
+        Private ReadOnly oQueueLock As New Object
+
         ' One token per line of "espeak-ng --voices" after its header: the language code is what
         ' espeak-ng takes with -v, the voice name and language make the description.
         Public Function GetVoices(Optional ByVal RequiredAttributes As String = "", Optional ByVal OptionalAttributes As String = "") As List(Of ISpeechObjectToken)
@@ -51,8 +57,13 @@ Namespace SpeechLib
         Public Function Speak(ByVal Text As String, ByVal Flags As SpeechVoiceSpeakFlags) As Integer
             Dim sVoice As String = ""
             If TypeOf Voice Is SpObjectToken Then sVoice = "-v " & CType(Voice, SpObjectToken).Id & " "
-            Dim oProcess As Process = Process.Start(StartInfo(sVoice & """" & Text.Replace("""", "'") & """"))
-            If (Flags And SpeechVoiceSpeakFlags.SVSFlagsAsync) = 0 Then oProcess.WaitForExit()
+            Dim sArguments As String = sVoice & """" & Text.Replace("""", "'") & """"
+            Dim oSpoken As Task
+            SyncLock oQueueLock
+                oQueue = oQueue.ContinueWith(Sub(oPrevious) Process.Start(StartInfo(sArguments)).WaitForExit(), TaskScheduler.Default)
+                oSpoken = oQueue
+            End SyncLock
+            If (Flags And SpeechVoiceSpeakFlags.SVSFlagsAsync) = 0 Then oSpoken.Wait()
             Return 0
         End Function
 
