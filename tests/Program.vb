@@ -38,9 +38,12 @@ Public NotInheritable Class Program
 
     ''' <summary>Starts the program with the given fields in its settings file, or none.</summary>
     Public Sub New(Optional ByVal sSettings As String = Nothing)
-        If IO.Directory.Exists(IO.Path.GetDirectoryName(SettingsPath)) Then IO.Directory.Delete(IO.Path.GetDirectoryName(SettingsPath), True)
-        If sSettings IsNot Nothing Then IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(SettingsPath))
-        If sSettings IsNot Nothing Then IO.File.WriteAllText(SettingsPath, "<Settings><Main>" & sSettings & "</Main></Settings>")
+        Dim sFolder As String = IO.Path.GetDirectoryName(SettingsPath)
+        If IO.Directory.Exists(sFolder) Then IO.Directory.Delete(sFolder, True)
+        If sSettings IsNot Nothing Then
+            IO.Directory.CreateDirectory(sFolder)
+            IO.File.WriteAllText(SettingsPath, "<Settings><Main>" & sSettings & "</Main></Settings>")
+        End If
         ' A new process starts with these.
         NorbeLia.Main.gUserName = Nothing
         NorbeLia.Main.gPassword = Nothing
