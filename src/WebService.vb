@@ -15,6 +15,7 @@ Friend Module WebService
     Public gOPanelURL As String = ""
     Private iAsyncState As AsyncState = AsyncState.Completed
     Private iAsyncState1 As AsyncState = AsyncState.Completed
+    Private bReportingProxyError As Boolean = False
 
     Public Sub AddProxy(ByRef oZService As zazachat.zazasoftware.NorbeLia)
         Dim NetCred As System.Net.NetworkCredential
@@ -47,9 +48,13 @@ Friend Module WebService
 
         Catch ex As Exception
             ' Errors are logged and not rethrown, so the caller goes on with the service as it
-            ' stands.
-            Dim sSource As String = ex.Source.ToString & " | WebService.AddProxy"
-            LogError("Alerter", ex.ToString, ex.Message.ToString, sSource)
+            ' stands. The report's own AddProxy fails the same way and is not reported again.
+            If Not bReportingProxyError Then
+                bReportingProxyError = True
+                Dim sSource As String = ex.Source.ToString & " | WebService.AddProxy"
+                LogError("Alerter", ex.ToString, ex.Message.ToString, sSource)
+                bReportingProxyError = False
+            End If
         Finally
             NetCred = Nothing
             WebProxy = Nothing

@@ -627,8 +627,7 @@ Public Class frmAlert
                         dsSettings.Main.AddMainRow(settingsmainRow)
 
                         'Check and create path if it does not exists
-                        Dim sLocalDir As String = Dir(ConfigDirname)
-                        If sLocalDir = "" Then
+                        If Not Directory.Exists(ConfigDirname) Then
                             MkDir(ConfigDirname)
                         End If
                         dsSettings.WriteXml(ConfigPathname, System.Data.XmlWriteMode.IgnoreSchema)
@@ -773,7 +772,7 @@ Public Class frmAlert
     End Sub
 
     Private Sub chkRememberMeHere_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRememberMeHere.CheckedChanged
-        If chkRememberMeHere.Checked = True Then
+        If chkRememberMeHere.Checked = False Then
             txtPassword.Text = ""
         End If
     End Sub

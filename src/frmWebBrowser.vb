@@ -72,9 +72,9 @@ Public Class frmWebBrowser
         ' Static, so the last seen "rel" of aOnlineOffline survives between page loads.
         Static sRefreshGridState As String = "1"
 
-        ' Autofill runs only on a login.aspx page on the panel host, with saved credentials and
-        ' remember-me on. A page containing "login failed" is skipped, so a rejected login is not
-        ' resubmitted on every load.
+        ' Autofill runs only on a login.aspx page on the panel host over HTTPS, with saved
+        ' credentials and remember-me on. A page containing "login failed" is skipped, so a
+        ' rejected login is not resubmitted on every load.
         If wbOperator.Document.Url.ToString.IndexOf("login.aspx") > 0 And wbOperator.DocumentText.ToLower.IndexOf("login failed") = -1 And gUserName <> "" And gPassword <> "" And bRememberME AndAlso IsOperatorPanelHost(wbOperator.Document.Url) Then
             wbOperator.Document.All("txtUsername").SetAttribute("value", gUserName)
             wbOperator.Document.All("txtPassword").SetAttribute("value", gPassword)
@@ -98,8 +98,8 @@ Public Class frmWebBrowser
         If oUrl Is Nothing Then Return False
         Dim oPanel As Uri = Nothing
         If Not Uri.TryCreate(sOperatorPanelURL, UriKind.Absolute, oPanel) Then Return False
-        ' Only the host is compared. Scheme, port and path are ignored.
-        Return String.Equals(oUrl.Host, oPanel.Host, StringComparison.OrdinalIgnoreCase)
+        ' The page must come over HTTPS; only the host is compared, port and path are ignored.
+        Return oUrl.Scheme = Uri.UriSchemeHttps AndAlso String.Equals(oUrl.Host, oPanel.Host, StringComparison.OrdinalIgnoreCase)
     End Function
 
     Private Sub wbOperator_Navigated(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles wbOperator.Navigated

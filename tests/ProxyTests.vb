@@ -44,6 +44,12 @@ Public Class ProxyTests
                 Dim oCredential As Net.NetworkCredential = CType(oCall.Proxy.Credentials, Net.NetworkCredential)
                 Assert.Equal({"joe", "secret", "office"}, {oCredential.UserName, oCredential.Password, oCredential.Domain})
                 Assert.True(CType(oCall.Proxy, Net.WebProxy).BypassProxyOnLocal)
+
+                ' A port out of range fails once, and the failure is reported once.
+                NorbeLia.Main.gProxyPort = "70000"
+                NorbeLia.WebService.AddProxy(oCall)
+                Program.WaitFor(Function() oService.Lines().Exists(Function(l) l.EndsWith("| WebService.AddProxy")), "no error report")
+                Assert.Single(oService.Lines().FindAll(Function(l) l.EndsWith("| WebService.AddProxy")))
             End Using
         End Using
     End Sub
