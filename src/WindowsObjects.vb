@@ -76,7 +76,7 @@ Module WindowsObjects
             ' Each line starts with the local date and time in the current culture's format.
             sw.WriteLine(Now & "   µ   " & strRow)
         Finally
-            sw.Dispose()
+            If sw IsNot Nothing Then sw.Dispose()
             sw = Nothing
         End Try
     End Sub

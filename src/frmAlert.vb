@@ -142,7 +142,7 @@ Public Class frmAlert
                     Else
                         If Me.cboVOX.Items.Count > 0 Then
                             cboVOX.SelectedIndex = 0
-                            Main.gSpeechSpeaker = 1
+                            Main.gSpeechSpeaker = 0
                         Else
                             Main.gSpeechSpeaker = 0
                         End If
@@ -573,6 +573,7 @@ Public Class frmAlert
             If Trim(txtUsername.Text) = "" Or Trim(txtPassword.Text) = "" Then
 
                 MsgBox("Please make sure that both Username and Password are filled in.", MsgBoxStyle.Exclamation, "NorbeLia - Warning")
+                Me.Cursor = Cursors.Default
                 Exit Sub
             Else
                 Main.gUserName = txtUsername.Text & ""
@@ -727,20 +728,20 @@ Public Class frmAlert
         If WindowsObjects.IsWelbeRioWEBOpen("Main Operator Panel", True, False) = False Then
             If gOperatorID > 0 Then
                 If WebService.IsOperatorOnline(iErrOUT) = True Then
-                    If Me.nfiAlert.Text.ToUpper <> "WelbeRioChat (" & gUserName & ") - Online".ToUpper Then
+                    If Me.nfiAlert.Text.ToUpper <> ("WelbeRioChat (" & gUserName & ") - Online").ToUpper Then
                         SwitchIcon(IconType.LoggedON)
                         mainTimer.Enabled = True
                         bLoggedIN = True
                     End If
                 Else
-                    If Me.nfiAlert.Text.ToUpper <> "WelbeRioChat (" & gUserName & ") - Offline".ToUpper And iErrOUT <> 13 Then
+                    If Me.nfiAlert.Text.ToUpper <> ("WelbeRioChat (" & gUserName & ") - Offline").ToUpper And iErrOUT <> 13 Then
                         SwitchIcon(IconType.LoggedOFF)
                         mainTimer.Enabled = False
                         bLoggedIN = False
                     End If
                 End If
             Else
-                If Me.nfiAlert.Text.ToUpper <> "WelbeRioChat (" & gUserName & ") - Offline".ToUpper Then
+                If Me.nfiAlert.Text.ToUpper <> ("WelbeRioChat (" & gUserName & ") - Offline").ToUpper Then
                     SwitchIcon(IconType.LoggedOFF)
                     mainTimer.Enabled = False
                     bLoggedIN = False

@@ -212,8 +212,8 @@ Module Main
         Dim NewHeight As Integer
         Dim NewWidth As Integer
         Try
-            NewWidth = Screen.PrimaryScreen.WorkingArea.Width
-            NewHeight = Screen.PrimaryScreen.WorkingArea.Height
+            NewWidth = Screen.PrimaryScreen.WorkingArea.Right
+            NewHeight = Screen.PrimaryScreen.WorkingArea.Bottom
             objForm.Left = NewWidth - objForm.Width
             objForm.Top = NewHeight - objForm.Height
         Catch ex As Exception
