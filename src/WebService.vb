@@ -6,7 +6,7 @@ Friend Module WebService
 
     ''' <summary>
     ''' Marks whether an asynchronous request is in flight. iAsyncState covers the chat, call and
-    ''' ticket poll, and iAsyncState1 covers the online check.
+    ''' ticket poll, and iOnlineAsyncState covers the online check.
     ''' </summary>
     Private Enum AsyncState
         Started
@@ -14,7 +14,7 @@ Friend Module WebService
     End Enum
     Public gOPanelURL As String = ""
     Private iAsyncState As AsyncState = AsyncState.Completed
-    Private iAsyncState1 As AsyncState = AsyncState.Completed
+    Private iOnlineAsyncState As AsyncState = AsyncState.Completed
     Private bReportingProxyError As Boolean = False
 
     Public Sub AddProxy(ByRef oZService As zazachat.zazasoftware.NorbeLia)
@@ -189,7 +189,7 @@ Friend Module WebService
         Try
             ' The flag is reset before Result is read, because reading the result of a failed or
             ' cancelled call throws and the flag must still be cleared.
-            iAsyncState1 = AsyncState.Completed
+            iOnlineAsyncState = AsyncState.Completed
             iStatus = CInt(args.Result)
             ' A status of zero from the service logs the alerter out. Any other value leaves the
             ' session alone.
@@ -197,7 +197,7 @@ Friend Module WebService
                 frmAlert.LogOut()
             End If
         Catch ex As Exception
-            iAsyncState1 = AsyncState.Completed
+            iOnlineAsyncState = AsyncState.Completed
         End Try
     End Sub
 
@@ -208,14 +208,14 @@ Friend Module WebService
             ' A call that finds a request still pending does not start a second one. It skips its
             ' turn and resets the flag, so the following call starts a new request even if the
             ' earlier one never reported back.
-            If iAsyncState1 = AsyncState.Started Then
-                iAsyncState1 = AsyncState.Completed
+            If iOnlineAsyncState = AsyncState.Started Then
+                iOnlineAsyncState = AsyncState.Completed
                 oService.Abort()
                 Exit Sub
             End If
             If IsConnectionAvailable() Then
                 AddProxy(oService)
-                iAsyncState1 = AsyncState.Started
+                iOnlineAsyncState = AsyncState.Started
                 AddHandler oService.IsOperatorOnlineCompleted, AddressOf IsOperatorOnlineCompleted
                 oService.IsOperatorOnlineAsync(gOperatorID, _
                                                   EncryptText(gUserName, "<encryption-key>"), _
@@ -408,11 +408,11 @@ Friend Module WebService
             If IsConnectionAvailable() Then
                 iSpecialStatus = 0
                 AddProxy(oService)
-                Dim iChatX As Double = oService.HasNewChatterMessages(gOperatorID, gURL, gLabelText, _
+                Dim iChatterMessages As Double = oService.HasNewChatterMessages(gOperatorID, gURL, gLabelText, _
                                                                       gLinkText, _
                                                                       EncryptText(gUserName, "<encryption-key>"), _
                                                                       EncryptText(gPassword, "<encryption-key>"))
-                If iChatX > 0 Then
+                If iChatterMessages > 0 Then
                     gLinkType = LinkType.WelbeRioCHAT
                     gAlertWav = AlertWav.Space
                     Notify(NotificationType.Response)
@@ -439,11 +439,11 @@ Friend Module WebService
             If IsConnectionAvailable() Then
                 iSpecialStatus = 0
                 AddProxy(oService)
-                Dim iChatY As Double = oService.HasNewOperatorMessages(gOperatorID, gURL, gLabelText, _
+                Dim iOperatorMessages As Double = oService.HasNewOperatorMessages(gOperatorID, gURL, gLabelText, _
                 gLinkText, _
                 EncryptText(gUserName, "<encryption-key>"), _
                 EncryptText(gPassword, "<encryption-key>"))
-                If iChatY > 0 Then
+                If iOperatorMessages > 0 Then
                     gLinkType = LinkType.WelbeRioCHAT
                     gAlertWav = AlertWav.Space
                     Notify(NotificationType.OpToOp)
@@ -463,12 +463,12 @@ Friend Module WebService
         End Try
     End Function
 
-    Public Function HasNewAnnouncements(ByRef IspecialStatus As Integer) As Boolean
+    Public Function HasNewAnnouncements(ByRef iSpecialStatus As Integer) As Boolean
         Dim oService As New zazachat.zazasoftware.NorbeLia
         Try
             If Not bLoggedIN Then Return False
             If IsConnectionAvailable() Then
-                IspecialStatus = 0
+                iSpecialStatus = 0
                 AddProxy(oService)
                 Dim iAnn As Double = oService.HasNewAnnouncements(gOperatorID, gLabelText, gURL, gLinkText, _
                                                                         EncryptText(gUserName, "<encryption-key>"), _
@@ -482,7 +482,7 @@ Friend Module WebService
                     Return False
                 End If
             Else
-                IspecialStatus = 13
+                iSpecialStatus = 13
             End If
         Catch ex As Exception
             Dim sSource As String = ex.Source.ToString & " | WebService.HasNewAnnouncements"
@@ -494,14 +494,14 @@ Friend Module WebService
     End Function
 
 
-    Public Function HasNewVisitors(ByRef IspecialStatus As Integer) As Boolean
+    Public Function HasNewVisitors(ByRef iSpecialStatus As Integer) As Boolean
         Dim oService As New zazachat.zazasoftware.NorbeLia
         Dim iVisitor As Double = 0.0
 
         Try
             If Not bLoggedIN Then Return False
             If IsConnectionAvailable() Then
-                IspecialStatus = 0
+                iSpecialStatus = 0
                 AddProxy(oService)
                 iVisitor = oService.HasNewVisitors(gOperatorID, gLastVisitorGUID, gURL, gLabelText, gLinkText, _
                         EncryptText(gUserName, "<encryption-key>"), _
@@ -524,7 +524,7 @@ Friend Module WebService
                 ' only against the one just before it.
                 gLastVisitorGUID = iVisitor
             Else
-                IspecialStatus = 13
+                iSpecialStatus = 13
             End If
         Catch ex As Exception
             Dim sSource As String = ex.Source.ToString & " | WebService.HasNewVisitors"
