@@ -20,7 +20,7 @@ Module WindowsObjects
     Public Declare Function ShowWindow Lib "user32" (ByVal lHwnd As IntPtr, ByVal lCmdShow As Integer) As Integer
     Public Declare Function SetActiveWindow Lib "user32" (ByVal hwnd As IntPtr) As Long
     Public Declare Function SetForegroundWindow Lib "user32" (ByVal hwnd As IntPtr) As Long
-    Public Declare Function SetWindowPos Lib "user32" (ByVal handleW1 As Integer, ByVal handleW1InsertWhere As Integer, ByVal w As Integer, ByVal x As Integer, ByVal y As Integer, ByVal z As Integer, ByVal wFlags As Integer) As Integer
+    Public Declare Function SetWindowPos Lib "user32" (ByVal hWnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
     Public Const SW_SHOWNOACTIVATE As Integer = 4
     Private Declare Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal process As IntPtr, ByVal minimumWorkingSetSize As Integer, ByVal maximumWorkingSetSize As Integer) As Integer
     Public Sub FlushMemory()
@@ -35,16 +35,16 @@ Module WindowsObjects
             SetProcessWorkingSetSize(Process.GetCurrentProcess().Handle, -1, -1)
         End If
     End Sub
-    Public Sub Terminate(ByVal sTartgetTitile As String)
+    Public Sub Terminate(ByVal sTargetTitle As String)
         On Error Resume Next
         Dim targetProcess As Process
-        Dim sFound As Boolean
+        Dim bFound As Boolean
         Dim myProcesses As Process() = Process.GetProcesses()
         For Each targetProcess In myProcesses
             ' The stars match the title anywhere in the window text, and wildcard characters in
             ' the title act as patterns. An empty title matches every process.
-            sFound = (targetProcess.MainWindowTitle Like "*" & sTartgetTitile & "*")
-            If sFound Then
+            bFound = (targetProcess.MainWindowTitle Like "*" & sTargetTitle & "*")
+            If bFound Then
                 targetProcess.Kill()
                 ' Only the first matching process is killed.
                 Exit Sub
@@ -52,18 +52,18 @@ Module WindowsObjects
         Next targetProcess
 
     End Sub
-    Public Function IsWelbeRioWEBOpen(ByVal sTartgetTitile As String, ByVal bSetFocus As Boolean, ByVal bTerminate As Boolean) As Boolean
+    Public Function IsWelbeRioWEBOpen(ByVal sTargetTitle As String, ByVal bSetFocus As Boolean, ByVal bTerminate As Boolean) As Boolean
         On Error Resume Next
-        Dim sFound As Boolean = False
+        Dim bFound As Boolean = False
         If Not frmWebBrowser Is Nothing Then
             If frmWebBrowser.Visible Then
                 ' A minimized window counts as not open, even while Visible.
                 If frmWebBrowser.WindowState = FormWindowState.Maximized Or frmWebBrowser.WindowState = FormWindowState.Normal Then
-                    sFound = True
+                    bFound = True
                 End If
             End If
         End If
-        Return sFound
+        Return bFound
     End Function
     Public Sub LogWrite(ByVal strRow As String, ByVal LogFilePath As String)
         Dim sw As StreamWriter
