@@ -239,7 +239,7 @@ Partial Public Class Settings
             Return Me.IsNull("ProxyUserName")
         End Function
 
-        Public Function IsProxyPassword() As Boolean
+        Public Function IsProxyPasswordNull() As Boolean
             Return Me.IsNull("ProxyPassword")
         End Function
 

@@ -110,10 +110,10 @@ Public Class frmAlert
                         chkRememberMeHere.Checked = settingsmainRow.RememberME
                         bRememberME = settingsmainRow.RememberME
                     End If
-                    If settingsmainRow.IsProxyUsernameNull = False Then
+                    If settingsmainRow.IsProxyUserNameNull = False Then
                         gProxyUserName = settingsmainRow.ProxyUserName
                     End If
-                    If settingsmainRow.IsProxyPassword = False Then
+                    If settingsmainRow.IsProxyPasswordNull = False Then
                         gProxyPassword = settingsmainRow.ProxyPassword
                     End If
                     If settingsmainRow.IsProxyDomainNull = False Then
@@ -657,31 +657,31 @@ Public Class frmAlert
                                     row.SetRememberMENull()
                                 End If
                                 If row.IsLogOFFTimeNull = False Then
-                                    row.SetLogOFFTimeNULL()
+                                    row.SetLogOFFTimeNull()
                                 End If
                                 If row.IsProxyDomainNull = False Then
-                                    row.SetProxyDomainNULL()
+                                    row.SetProxyDomainNull()
                                 End If
-                                If row.IsProxyUsernameNull = False Then
-                                    row.SetProxyUserNameNULL()
+                                If row.IsProxyUserNameNull = False Then
+                                    row.SetProxyUserNameNull()
                                 End If
-                                If row.IsProxyPassword = False Then
-                                    row.SetProxyPasswordNULL()
+                                If row.IsProxyPasswordNull = False Then
+                                    row.SetProxyPasswordNull()
                                 End If
                                 If row.IsProxyPortNull = False Then
-                                    row.SetProxyPortNULL()
+                                    row.SetProxyPortNull()
                                 End If
                                 If row.IsProxyIP1Null = False Then
-                                    row.SetProxyIP1NULL()
+                                    row.SetProxyIP1Null()
                                 End If
                                 If row.IsProxyIP2Null = False Then
-                                    row.SetProxyIP2NULL()
+                                    row.SetProxyIP2Null()
                                 End If
                                 If row.IsProxyIP3Null = False Then
-                                    row.SetProxyIP3NULL()
+                                    row.SetProxyIP3Null()
                                 End If
                                 If row.IsProxyIP4Null = False Then
-                                    row.SetProxyIP4NULL()
+                                    row.SetProxyIP4Null()
                                 End If
 
                                 ds.WriteXml(ConfigPathname, System.Data.XmlWriteMode.IgnoreSchema)
