@@ -37,7 +37,7 @@ Public Class Sound
             Dim resourceStream As System.IO.Stream
             Dim assemblyName As String
 
-            assemblyName = Reflection.Assembly.GetExecutingAssembly.GetName.Name.ToString()
+            assemblyName = Reflection.Assembly.GetExecutingAssembly.GetName.Name
             ' Resource names are the assembly name, a dot, then wav, so wav "alert.wav" in
             ' assembly "App" looks up "App.alert.wav".
             resourceStream = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream(assemblyName & "." & wav)

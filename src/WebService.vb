@@ -179,7 +179,6 @@ Friend Module WebService
         Catch ex As Exception
             Dim sSource As String = ex.Source.ToString & " | WebService.IENavigate"
             LogError("NorbeLia", ex.ToString, ex.Message.ToString, sSource)
-        Finally
         End Try
     End Function
 
@@ -203,7 +202,6 @@ Friend Module WebService
 
     Public Sub IsOperatorOnlineAsync()
         Dim oService As New zazachat.zazasoftware.NorbeLia
-        Dim iStatus As Integer = 0
         Try
             ' A call that finds a request still pending does not start a second one. It skips its
             ' turn and resets the flag, so the following call starts a new request even if the
@@ -232,14 +230,12 @@ Friend Module WebService
 
     Public Function IsOperatorOnline(ByRef iStatus As Integer) As Boolean
         Dim oService As New zazachat.zazasoftware.NorbeLia
-        Dim bOnline As Boolean = False
         Try
             If IsConnectionAvailable() Then
                 AddProxy(oService)
-                bOnline = oService.IsOperatorOnline(gOperatorID, _
+                Return oService.IsOperatorOnline(gOperatorID, _
                                                   EncryptText(gUserName, "<encryption-key>"), _
                                                   EncryptText(gPassword, "<encryption-key>"))
-                Return bOnline
             Else
                 Return False
             End If
@@ -248,11 +244,10 @@ Friend Module WebService
             ' A failed check is reported as online with status 13, so an error reaching the
             ' service does not end the session. Without a connection the result is False and
             ' iStatus is left as passed in.
-            bOnline = True
             iStatus = 13
             Dim sSource As String = ex.Source.ToString & " | WebService.IsOperatorOnline"
             LogError("NorbeLia", ex.ToString, ex.Message.ToString, sSource)
-            Return bOnline
+            Return True
         Finally
             If Not oService Is Nothing Then oService.Dispose()
             oService = Nothing
@@ -327,7 +322,6 @@ Friend Module WebService
 
     Public Sub HasNewChatsCallsTicketsAsync()
         Dim oService As New zazachat.zazasoftware.NorbeLia
-        Dim iSpecialStatus As Integer = 0
         Try
             ' Same guard as the online check. A call made while logged out also clears the flag
             ' and does nothing.

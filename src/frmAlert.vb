@@ -40,15 +40,12 @@ Public Class frmAlert
     End Sub
 
     Public Sub ShowMe()
-        Dim oTargetForm As Form
-
         Visible = True
         Me.WindowState = FormWindowState.Normal
         Me.Width = 264
         Me.Height = 376
 
-        oTargetForm = Me
-        AlignOverTray(oTargetForm)
+        AlignOverTray(Me)
 
         Me.Show()
     End Sub
@@ -89,12 +86,12 @@ Public Class frmAlert
                     settingsmainRow = dsSettings.Main.Rows(0)
                     If settingsmainRow.IsUsernameNull = False Then
                         'UserName
-                        txtUsername.Text = Security.DecryptText(settingsmainRow.Username.ToString, "ENCRYPTION_KEY_PLACEHOLDER")
+                        txtUsername.Text = Security.DecryptText(settingsmainRow.Username, "ENCRYPTION_KEY_PLACEHOLDER")
                         Main.gUserName = Me.txtUsername.Text
                     End If
                     If settingsmainRow.IsPasswordNull = False Then
                         'Password
-                        txtPassword.Text = Security.DecryptText(settingsmainRow.Password.ToString, "ENCRYPTION_KEY_PLACEHOLDER")
+                        txtPassword.Text = Security.DecryptText(settingsmainRow.Password, "ENCRYPTION_KEY_PLACEHOLDER")
                         Main.gPassword = Me.txtPassword.Text
                     End If
                     If settingsmainRow.IsLogOFFTimeNull = False Then
@@ -265,7 +262,7 @@ Public Class frmAlert
 
         GetSettings()
 
-        If Main.gUserName.ToString.Trim = "" And Main.gPassword.ToString.Trim = "" Then
+        If Main.gUserName.Trim = "" And Main.gPassword.Trim = "" Then
             ShowMe()
             lnkCreateAccount.Visible = True
         Else

@@ -47,8 +47,6 @@ Public Class frmWebBrowser
             Dim sSource As String
             sSource = ex.Source.ToString() & " | " & "WebService.frmWebBrowser_Load"
             LogError("Alerter", ex.ToString(), ex.Message.ToString(), sSource)
-        Finally
-
         End Try
 
     End Sub
@@ -89,7 +87,7 @@ Public Class frmWebBrowser
             End If
         Else
             ' Any other page resets the state to "1".
-            sRefreshGridState = 1
+            sRefreshGridState = "1"
         End If
 
     End Sub

@@ -183,7 +183,6 @@ Module Main
             Dim sSource As String
             sSource = gOperatorID & " | " & Now & " | " & ex.Source.ToString() & " | " & "Notification.Shown"
             LogError("NorbeLia", ex.ToString(), ex.Message.ToString(), sSource)
-        Finally
         End Try
 
     End Sub
@@ -286,7 +285,7 @@ Module Main
     Function GetEmbeddedIcon(ByVal strName As String) As Icon
 
         Dim sourceAssembly As Reflection.Assembly = Reflection.Assembly.GetExecutingAssembly()
-        Dim sourceAssemblyName As String = sourceAssembly.GetName().Name.ToString()
+        Dim sourceAssemblyName As String = sourceAssembly.GetName().Name
         ' The resource name is the assembly name, a dot, then strName. A missing resource is not
         ' handled here.
         Dim stream As IO.Stream = sourceAssembly.GetManifestResourceStream(sourceAssemblyName & "." & strName)

@@ -245,14 +245,10 @@ Namespace zazachat.zazasoftware
         
         <System.Web.Services.Protocols.SoapDocumentMethodAttribute("http://tempuri.org/LiveChatClient/NorbeLia/IsOperatorOnline", RequestNamespace:="http://tempuri.org/LiveChatClient/NorbeLia", ResponseNamespace:="http://tempuri.org/LiveChatClient/NorbeLia", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
         Public Function IsOperatorOnline(ByVal iOperatorID As Integer, ByVal sUsername As String, ByVal sPassword As String) As Boolean
-            ' Any exception from the request or the cast is rethrown, so a failed call is not
-            ' taken for an operator reported offline.
-            Try
-                Dim results() As Object = Me.Invoke("IsOperatorOnline", New Object() {iOperatorID, sUsername, sPassword})
-                Return CType(results(0),Boolean)
-            Catch ex As Exception
-                Throw
-            End Try
+            ' Any exception from the request or the cast reaches the caller, so a failed call is
+            ' not taken for an operator reported offline.
+            Dim results() As Object = Me.Invoke("IsOperatorOnline", New Object() {iOperatorID, sUsername, sPassword})
+            Return CType(results(0),Boolean)
         End Function
         
         Public Function BeginIsOperatorOnline(ByVal iOperatorID As Integer, ByVal sUsername As String, ByVal sPassword As String, ByVal callback As System.AsyncCallback, ByVal asyncState As Object) As System.IAsyncResult
