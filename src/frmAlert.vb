@@ -149,7 +149,7 @@ Public Class frmAlert
                         cboAlertType.SelectedIndex = settingsmainRow.AlertType
                         gAlertType = settingsmainRow.AlertType
                     Else
-                        cboAlertType.SelectedIndex = 0
+                        cboAlertType.SelectedIndex = Main.AlertType.Sound
                         Main.gAlertType = Main.AlertType.Sound
                     End If
                     If settingsmainRow.IsShowStatsNull = False Then
@@ -756,7 +756,7 @@ Public Class frmAlert
     End Sub
 
     Private Sub cboAlertType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboAlertType.SelectedIndexChanged
-        If cboAlertType.SelectedIndex = 1 Then
+        If cboAlertType.SelectedIndex = AlertType.Voice Then
             lblVoice.Visible = True
             cboVOX.Visible = True
         Else
