@@ -137,12 +137,8 @@ Public Class frmAlert
                         cboVOX.SelectedIndex = settingsmainRow.SpeechSpeaker
                         gSpeechSpeaker = settingsmainRow.SpeechSpeaker
                     Else
-                        If Me.cboVOX.Items.Count > 0 Then
-                            cboVOX.SelectedIndex = 0
-                            Main.gSpeechSpeaker = 0
-                        Else
-                            Main.gSpeechSpeaker = 0
-                        End If
+                        If Me.cboVOX.Items.Count > 0 Then cboVOX.SelectedIndex = 0
+                        Main.gSpeechSpeaker = 0
                     End If
                     If settingsmainRow.IsAlertTypeNull = False Then
                         'Alert Type
